@@ -4,7 +4,7 @@ Public Module ModFerienFeiertage
     Public CurrCountryName As String = ""
     Public CurrBLKT As String = ""
     Public CurrBLKTName As String = ""
-    Public CurrYear As Integer
+    Public CurrYear As Integer = Now.Year
     Public strInclFTs As String = ""
     Public arrBLKuerzelDE() As String = {}
     Public arrBLKuerzelAT() As String = {}
@@ -28,4 +28,14 @@ Public Module ModFerienFeiertage
 
     Public Sub ShowEditFeiertage()
     End Sub
+
+    ''' <summary>Name of the public holiday on that date if it is in strInclFTs, else "".</summary>
+    Public Function GetFeiertag(dtDate As Date) As String
+        Return ""
+    End Function
+
+    ''' <summary>Name of CurrBLKT's school holidays on that date, else "".</summary>
+    Public Function GetFerien(dtDate As Date) As String
+        Return ""
+    End Function
 End Module

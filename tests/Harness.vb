@@ -144,6 +144,18 @@ Public Module Harness
         Pump(100)
     End Sub
 
+    ''' <summary>Runs the action while Ctrl is held down on the form's window (xdotool).</summary>
+    Public Sub WithCtrl(frm As Form, action As Action)
+        Process.Start("xdotool", "windowfocus --sync " & frm.Handle.ToInt64() & " keydown ctrl").WaitForExit()
+        Pump(200)
+        Try
+            action()
+        Finally
+            Process.Start("xdotool", "keyup ctrl").WaitForExit()
+            Pump(200)
+        End Try
+    End Sub
+
     ''' <summary>The addresses runURL opened, waiting a little for the first.</summary>
     Public Function OpenedURLs() As String()
         WaitFor(Function() File.Exists(OpenedLog), 3000)
