@@ -66,7 +66,9 @@ Partial Public Class frmMain
                         dgviCalendars.Rows.Remove(hWasHere)
                     Else
                         ' Checking the row raises CellValueChanged, which rebuilds the marks
-                        ' unless Startup is set.
+                        ' unless Startup is set. A checkbox cell still in edit mode (the first row's,
+                        ' EditOnEnter) is committed first, else leaving it writes its old value back.
+                        dgviCalendars.EndEdit()
                         dgviCalendars.Rows(iCalRow).Cells(dgvcShowDates.Index).Value = True
                     End If
 
@@ -213,6 +215,7 @@ Partial Public Class frmMain
 
         ' alle Kalender, die nicht nutzbar waren, löschen
         For Each hRow As DataGridViewRow In lstRevmoveicalRows
+            RemoveiCalDates(hRow.Index, True)
             dgviCalendars.Rows.Remove(hRow)
         Next
 
