@@ -66,8 +66,7 @@ Partial Public Class frmMain
                         dgviCalendars.Rows.Remove(hWasHere)
                     Else
                         ' Checking the row raises CellValueChanged, which rebuilds the marks
-                        ' unless Startup is set. A checkbox cell still in edit mode (the first row's,
-                        ' EditOnEnter) is committed first, else leaving it writes its old value back.
+                        ' unless Startup is set; EndEdit first, or a checkbox left in edit mode reverts it.
                         dgviCalendars.EndEdit()
                         dgviCalendars.Rows(iCalRow).Cells(dgvcShowDates.Index).Value = True
                     End If

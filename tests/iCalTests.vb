@@ -104,7 +104,9 @@ Public Class iCalTests
                      Assert.True(File.Exists(Path.Combine(AppDataPath(), "iCal", objRow.Cells(CurrForm.dgvcDateipfad.Index).Value)))
                      Assert.Equal("09.03. 10.03.", Marked())
                      Assert.Equal("Osterferien", iCalDatesToMark(#3/10/2026#).ToolTip)
-                     Assert.Equal(objRow.Cells(CurrForm.dgvcDateColor.Index).Style.BackColor, iCalDatesToMark(#3/10/2026#).LegendColor)
+                     CurrForm.ucCal_1.GotoDate(#3/1/2026#)
+                     Dim btnDay = CurrForm.ucCal_1.pnlButtons.Controls.Cast(Of Control).First(Function(b) b.Text = "10")
+                     Assert.Equal(objRow.Cells(CurrForm.dgvcDateColor.Index).Style.BackColor, btnDay.BackColor)
 
                      CurrForm.btnOK.PerformClick()
                      Pump(300)
