@@ -377,7 +377,7 @@ Public Class AddinModule
     ' the dialog.
     CurrHTML = ""
 
-    If sender Is rbtnInsertCals Then
+    If My.Computer.Keyboard.CtrlKeyDown Or sender Is rbtnInsertCals Then
       CurrMode = "insert"
     Else
       CurrMode = "newmail"
@@ -388,8 +388,7 @@ Public Class AddinModule
        CurrForm = New frmMain
     End If
     With CurrForm
-      ' Holding Ctrl on the new-message button opens the dialog in "insert" mode, while CurrMode
-      ' stays "newmail".
+      ' Holding Ctrl on the new-message button opens the dialog in "insert" mode.
       If My.Computer.Keyboard.CtrlKeyDown Or sender Is rbtnInsertCals Then
         .InitDialog("insert")
       Else

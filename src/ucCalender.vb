@@ -67,7 +67,7 @@ Public Class ucCalender
         Next i
 
         For i = 1 To 12
-            cmsMonth.Items.Add(Split(txtMonths, ",")(i - 1)).Tag = i
+            cmsMonth.Items.Add(Split(txtMonths, ",")(i - 1), Nothing, AddressOf mnuMonth_Click).Tag = i
         Next i
 
         GotoDate(Today)
@@ -282,7 +282,7 @@ Public Class ucCalender
         ' zwei Jahre vor und nach dem angezeigten
         cmsYear.Items.Clear()
         For i = mCurrDate.Year - 2 To mCurrDate.Year + 2
-            With DirectCast(cmsYear.Items.Add(i.ToString), ToolStripMenuItem)
+            With DirectCast(cmsYear.Items.Add(i.ToString, Nothing, AddressOf mnuYear_Click), ToolStripMenuItem)
                 .Tag = i
                 .Checked = (i = mCurrDate.Year)
             End With
@@ -290,13 +290,13 @@ Public Class ucCalender
         cmsYear.Show(dbtnYear, 0, dbtnYear.Height)
     End Sub
 
-    Private Sub cmsMonth_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles cmsMonth.ItemClicked
-        GotoDate(DateSerial(mCurrDate.Year, e.ClickedItem.Tag, 1))
+    Private Sub mnuMonth_Click(sender As Object, e As EventArgs)
+        GotoDate(DateSerial(mCurrDate.Year, sender.Tag, 1))
         RaiseEvent MonthChanged(Me, mCurrDate.Year, mCurrDate.Month)
     End Sub
 
-    Private Sub cmsYear_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles cmsYear.ItemClicked
-        GotoDate(DateSerial(e.ClickedItem.Tag, mCurrDate.Month, 1))
+    Private Sub mnuYear_Click(sender As Object, e As EventArgs)
+        GotoDate(DateSerial(sender.Tag, mCurrDate.Month, 1))
         RaiseEvent YearChanged(Me, mCurrDate.Year, mCurrDate.Month)
     End Sub
 
