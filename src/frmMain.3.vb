@@ -152,6 +152,7 @@ Partial Public Class frmMain
                     strBLKT = GetInclFTs(theTag)
 
                     SaveSetting("DranoNia", "OlMonatsKal", CurrCountry & "/InclFTs", strBLKT)
+                    strInclFTs = strBLKT & ";"
 
                 End If
 
@@ -170,6 +171,9 @@ Partial Public Class frmMain
             CurrBLKTName = theBLKT
 
 
+            ' The school holiday overview is not offered for Switzerland.
+            btnFerienuebersicht.Enabled = (CurrCountry <> "CH")
+
             ' During startup only the menus and labels are set. The calendars are not given a
             ' country code and the country is not saved.
             If Startup Then Exit Sub
@@ -185,9 +189,6 @@ Partial Public Class frmMain
             End If
 
             Call SaveSetting("DranoNia", "OlMonatsKal", "Country", CurrCountry)
-
-            ' The school holiday overview is not offered for Switzerland.
-            btnFerienuebersicht.Enabled = (CurrCountry <> "CH")
 
         End If
     End Sub
@@ -265,6 +266,7 @@ Partial Public Class frmMain
 
             Call FeiertageLaden(CurrCountry, CurrYear, False)
             Call FerienLaden(CurrCountry)
+            strInclFTs = GetInclFTs(ftrs) & ";"
 
             If cbFerien.Checked Or cbFeiertage.Checked Then
 
