@@ -209,7 +209,7 @@ Public Module ModFerienFeiertage
         If strFTLand <> CurrCountry Or Not lstFTJahre.Contains(dtDate.Year) Then FeiertageLaden(CurrCountry, dtDate.Year, True)
         If Not dicFTs.TryGetValue(dtDate.Date, strNamen) Then Return ""
 
-        Return Join(Split(strNamen, ";").Where(Function(s) InStr(";" & strInclFTs, ";" & s & ";") > 0).ToArray(), ", ")
+        Return String.Join(", ", Split(strNamen, ";").Where(Function(s) InStr(";" & strInclFTs, ";" & s & ";") > 0))
     End Function
 
     ''' <summary>Name of CurrBLKT's school holidays on that date, else "".</summary>
