@@ -60,6 +60,7 @@ Public Module ModFerienFeiertage
         Return lstZeilen
     End Function
 
+    ''' <summary>Die Regionen des Landes ("Kürzel;Name").</summary>
     Public Function Regionen(strCountry As String) As String()
         Select Case strCountry
             Case "AT" : Return arrBLKuerzelAT
@@ -122,7 +123,7 @@ Public Module ModFerienFeiertage
     ''' Das Datum einer Feiertagsregel im Jahr: "TT.MM" fest, "O+n"/"O-n" Tage ab Ostersonntag,
     ''' "TT.MM+Wn" der erste Wochentag n (1 = Montag ... 7 = Sonntag) ab TT.MM.
     ''' </summary>
-    Public Function FTDatum(strRegel As String, intYear As Integer) As Date
+    Private Function FTDatum(strRegel As String, intYear As Integer) As Date
         Dim dtFT As Date
 
         If strRegel.StartsWith("O") Then Return Ostersonntag(intYear).AddDays(CInt(Mid(strRegel, 2)))

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class frmFerienUebersicht
 
-    Private Sub clYear_SelectedIndexChanged(sender As Object, e As EventArgs) Handles MyBase.Load, clYear.SelectedIndexChanged
+    Private Sub FerienZeigen(sender As Object, e As EventArgs) Handles MyBase.Load, clYear.SelectedIndexChanged
         Dim intYear As Integer = Val(clYear.Text)
         Dim lstArten As List(Of String)
         Dim arrZeile() As String
