@@ -33,7 +33,7 @@ Public Class frmFerienUebersicht
                 For Each objF In lstFerien
                     If objF.Region = Split(strBLKT, ";")(0) And objF.Von.Year <= intYear And objF.Bis.Year >= intYear Then
                         i = lstArten.IndexOf(objF.Name) + 1
-                        arrZeile(i) = arrZeile(i) & IIf(arrZeile(i) = "", "", ", ") & Tag(objF.Von, intYear) & IIf(objF.Bis = objF.Von, "", " - " & Tag(objF.Bis, intYear))
+                        arrZeile(i) = arrZeile(i) & IIf(arrZeile(i) = "", "", ", ") & TagText(objF.Von, intYear) & IIf(objF.Bis = objF.Von, "", " - " & TagText(objF.Bis, intYear))
                     End If
                 Next
                 .Rows.Add(arrZeile)
@@ -42,7 +42,7 @@ Public Class frmFerienUebersicht
         End With
     End Sub
 
-    Private Function Tag(dtTag As Date, intYear As Integer) As String
+    Private Function TagText(dtTag As Date, intYear As Integer) As String
         Return dtTag.ToString(IIf(dtTag.Year = intYear, "dd.MM.", "dd.MM.yyyy"))
     End Function
 
