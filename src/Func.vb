@@ -55,22 +55,24 @@ Public Module Func
     End Sub
 
     ''' <summary>
-    ''' Zielordner einer Verknüpfung (.lnk): der lokale Basispfad aus dem LinkInfo-Block.
+    ''' Zielordner einer Verknüpfung (.lnk): lokaler Basispfad und gemeinsames Pfadende aus dem
+    ''' LinkInfo-Block; "" wenn die Verknüpfung keinen lokalen Pfad hat.
     ''' </summary>
     Public Function ResolveLink(strLinkFile As String) As String
         Dim bytLink() As Byte = File.ReadAllBytes(strLinkFile)
         Dim intFlags As Integer = BitConverter.ToInt32(bytLink, &H14)
         Dim intPos As Integer = &H4C
-        Dim intEnd As Integer
 
         ' HasLinkTargetIDList: die ID-Liste überspringen
         If (intFlags And 1) <> 0 Then intPos += 2 + BitConverter.ToUInt16(bytLink, intPos)
-        ' HasLinkInfo fehlt: kein lokaler Pfad
-        If (intFlags And 2) = 0 Then Return ""
+        ' HasLinkInfo oder darin VolumeIDAndLocalBasePath fehlt: kein lokaler Pfad
+        If (intFlags And 2) = 0 OrElse (BitConverter.ToInt32(bytLink, intPos + 8) And 1) = 0 Then Return ""
 
-        intPos += BitConverter.ToInt32(bytLink, intPos + 16)
-        intEnd = Array.IndexOf(bytLink, CByte(0), intPos)
-        ResolveLink = Encoding.Default.GetString(bytLink, intPos, intEnd - intPos)
+        ResolveLink = LinkString(bytLink, intPos + BitConverter.ToInt32(bytLink, intPos + 16)) & LinkString(bytLink, intPos + BitConverter.ToInt32(bytLink, intPos + 24))
+    End Function
+
+    Private Function LinkString(bytLink() As Byte, intPos As Integer) As String
+        Return Encoding.Default.GetString(bytLink, intPos, Array.IndexOf(bytLink, CByte(0), intPos) - intPos)
     End Function
 
     Public Sub SaveTextFile(strText As String, strFile As String, objEncoding As Encoding)

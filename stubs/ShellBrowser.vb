@@ -28,6 +28,11 @@ Namespace Jam.Shell
         Public Property ShowRecycleBin As Boolean
         Public Property SpecialFolder As ShellFolder
 
+        Public Sub New()
+            ' The selected folder stays marked while another control has the focus.
+            HideSelection = False
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
@@ -79,6 +84,12 @@ Namespace Jam.Shell
             For Each strRoot In Environment.GetLogicalDrives().Select(Function(d) Path.GetPathRoot(d)).Distinct()
                 Nodes.Add(NewNode(strRoot, strRoot))
             Next
+        End Sub
+
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            ' A folder selected before the tree was shown is scrolled into view once it is shown.
+            If Visible AndAlso SelectedNode IsNot Nothing Then SelectedNode.EnsureVisible()
         End Sub
 
         Protected Overrides Sub OnBeforeExpand(e As TreeViewCancelEventArgs)
