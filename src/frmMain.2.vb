@@ -135,6 +135,8 @@ Partial Public Class frmMain
         ttForm.SetToolTip(btnOK, "Monatskalender in Nachricht einfügen")
         If CurrMode = "insert" Then
             btnOK.Text = "Einfügen"
+        Else
+            btnOK.Text = " Nachricht anlegen"
         End If
 
         ' An empty stored path falls back to the Signatures folder under the user's AppData.

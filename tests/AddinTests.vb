@@ -123,8 +123,11 @@ Public Class AddinTests
                  Assert.Same(frm.pgMain, frm.regMain.SelectedTab)
                  Assert.True(frm.btnOK.Visible)
 
-                 ClickRibbon(objHost.pnlRibbon, "Nachricht mit Monatskalendern")
+                 WithCtrl(objHost, Sub() ClickRibbon(objHost.pnlRibbon, "Nachricht mit Monatskalendern"))
                  Assert.Same(frm, CurrForm)
+                 Assert.Equal("Einfügen", frm.btnOK.Text)
+                 ClickRibbon(objHost.pnlRibbon, "Nachricht mit Monatskalendern")
+                 Assert.Equal(" Nachricht anlegen", frm.btnOK.Text)
                  frm.Close()
                  ClickRibbon(objHost.pnlRibbon, "Nachricht mit Monatskalendern")
                  Assert.NotSame(frm, CurrForm)
