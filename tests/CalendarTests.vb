@@ -25,7 +25,7 @@ Public Class CalendarTests
 
     ''' <summary>A mouse click on a label (week number or weekday header).</summary>
     Private Sub ClickLabel(ucCal As ucCalender, strName As String)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ucCal.Controls(strName), {EventArgs.Empty})
+        Raise(ucCal.Controls(strName), "OnClick", EventArgs.Empty)
     End Sub
 
     Private Function NewMail(objHost As HostWindow) As Outlook.Inspector

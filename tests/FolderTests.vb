@@ -9,11 +9,6 @@ Public Class FolderTests
     ''' <summary>A folder outside HOME, so that the disk entry (My Documents) is not the start folder's storage.</summary>
     Private Shared ReadOnly strTemp As String = Path.Combine(Path.GetTempPath(), "Ordner-" & Process.GetCurrentProcess().Id)
 
-    ''' <summary>Raises a control's event handler as the user's action would (the options' group is hidden).</summary>
-    Private Shared Sub Raise(ctlTarget As Control, strMethod As String, objArgs As EventArgs)
-        ctlTarget.GetType().GetMethod(strMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctlTarget, {objArgs})
-    End Sub
-
     ''' <summary>
     ''' Runs the steps on the folder dialog once its Load (which lets messages run) has ended, from a
     ''' timer of its own, so that the harness answers the dialogs the steps open.

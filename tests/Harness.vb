@@ -100,6 +100,11 @@ Public Module Harness
         Return ctlParent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    ''' <summary>Raises a control's event as the user's action would, through its protected On... method.</summary>
+    Public Sub Raise(objTarget As Object, strMethod As String, objArgs As EventArgs)
+        objTarget.GetType().GetMethod(strMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {objArgs.GetType()}, Nothing).Invoke(objTarget, {objArgs})
+    End Sub
+
     ''' <summary>Lets window messages, timers and posted messages run for the given time.</summary>
     Public Sub Pump(intMilliseconds As Integer)
         Dim dtEnd = Now.AddMilliseconds(intMilliseconds)

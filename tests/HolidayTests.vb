@@ -5,7 +5,7 @@ Public Class HolidayTests
     ''' <summary>Clicks the menu item as a user does: the menu raises ItemClicked.</summary>
     Private Shared Sub ClickMenu(cms As ContextMenuStrip, strText As String)
         Dim itm = cms.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = strText)
-        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cms, {New ToolStripItemClickedEventArgs(itm)})
+        Raise(cms, "OnItemClicked", New ToolStripItemClickedEventArgs(itm))
         Pump(50)
     End Sub
 

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>iCal subscriptions in frmMain's grid: add, show, colour, update, remove, persist, info.</summary>
@@ -36,10 +35,6 @@ Public Class iCalTests
                End Sub, Enter(strTitle))
         Answer(objMore)
         CurrForm.btnAddCalendar.PerformClick()
-    End Sub
-
-    Private Shared Sub Raise(objTarget As Object, strMethod As String, objArgs As EventArgs)
-        objTarget.GetType().GetMethod(strMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {objArgs.GetType()}, Nothing).Invoke(objTarget, {objArgs})
     End Sub
 
     Private Shared Function Marked() As String
