@@ -122,10 +122,13 @@ Public Module Func
                                        .StartPosition = FormStartPosition.CenterScreen, .ClientSize = New Size(420, 130), .ShowInTaskbar = False}
         Dim picIcon As New PictureBox With {.Location = New Point(10, 10), .Size = New Size(32, 32), .Image = SystemIcons.Question.ToBitmap, .Visible = (intIcon = eIcons.vbQuestion)}
         Dim lblPrompt As New Label With {.Text = strPrompt, .Location = New Point(50, 10), .Size = New Size(360, 45)}
-        Dim txtInput As New TextBox With {.Text = strDefault, .Location = New Point(50, 60), .Width = 360, .UseSystemPasswordChar = blnPassword}
-        Dim btnOK As New Button With {.Text = IIf(strOKText = "", "OK", strOKText), .DialogResult = DialogResult.OK, .Location = New Point(230, 95)}
-        Dim btnCancel As New Button With {.Text = IIf(strCancelText = "", "Abbrechen", strCancelText), .DialogResult = DialogResult.Cancel, .Location = New Point(320, 95)}
+        Dim intShift As Integer = Math.Max(0, lblPrompt.GetPreferredSize(New Size(360, 0)).Height - 45)
+        Dim txtInput As New TextBox With {.Text = strDefault, .Location = New Point(50, 60 + intShift), .Width = 360, .UseSystemPasswordChar = blnPassword}
+        Dim btnOK As New Button With {.Text = IIf(strOKText = "", "OK", strOKText), .DialogResult = DialogResult.OK, .Location = New Point(230, 95 + intShift)}
+        Dim btnCancel As New Button With {.Text = IIf(strCancelText = "", "Abbrechen", strCancelText), .DialogResult = DialogResult.Cancel, .Location = New Point(320, 95 + intShift)}
 
+        lblPrompt.Height += intShift
+        frmInput.Height += intShift
         frmInput.Controls.AddRange({picIcon, lblPrompt, txtInput, btnOK, btnCancel})
         frmInput.AcceptButton = btnOK
         frmInput.CancelButton = btnCancel

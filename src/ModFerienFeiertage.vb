@@ -196,7 +196,7 @@ Public Module ModFerienFeiertage
                 For Each i As Integer In clbFTs.CheckedIndices
                     lstAuswahl.Add(lstFTRegeln(i)(0))
                 Next
-                SaveSetting("DranoNia", "OlMonatsKal", CurrCountry & "/InclFTs", Join(lstAuswahl.ToArray(), ";"))
+                SaveSetting("DranoNia", "OlMonatsKal", CurrCountry & "/InclFTs", String.Join(";", lstAuswahl))
             End If
             .Dispose()
         End With

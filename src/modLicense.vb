@@ -50,7 +50,7 @@ Public Module modLicense
     Public Sub ShowLICDialog(frmOwner As Form, blnUnused As Boolean)
         Dim strKey As String
 
-        strKey = InpBoxEx("Lizenzstatus: " & GetLICStateText() & vbNewLine & vbNewLine & "Lizenzschlüssel eingeben:", txtTitel, strLICKey, eIcons.vbQuestion, "Prüfen", "", False, "", False, False)
+        strKey = InpBoxEx("Lizenzstatus: " & GetLICStateText() & vbNewLine & vbNewLine & "Lizenzschlüssel eingeben:", txtTitel, strLICKey, eIcons.vbQuestion, "Prüfen", "", False, "", False, False).Trim
         If strKey = "" Then Exit Sub
 
         SaveTextFile(strKey, AppDataPath() & LICFile, Nothing)

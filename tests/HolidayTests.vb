@@ -130,6 +130,17 @@ Public Class HolidayTests
                  CurrForm.btnFeiertageBearbeiten.PerformClick()
                  Assert.Equal(strBefore, Setting("DE/InclFTs"))
                  Assert.StartsWith("Feiertage bearbeiten: Deutschland", DialogTexts(1))
+
+                 Answer(Sub(f)
+                            Dim clb = AllControls(f).OfType(Of CheckedListBox)().First()
+                            For Each i As Integer In clb.CheckedIndices.Cast(Of Integer)().ToArray()
+                                clb.SetItemChecked(i, False)
+                            Next
+                            f.DialogResult = DialogResult.OK
+                        End Sub)
+                 CurrForm.btnFeiertageBearbeiten.PerformClick()
+                 Assert.Equal("", Setting("DE/InclFTs"))
+                 Assert.Equal(0, Mark(CurrForm.ucCal_1, #12/26/2026#))
                  objHost.Close()
              End Sub)
     End Sub
