@@ -37,9 +37,11 @@ Public Class BorderedLabel
             borderColor = Color.Black
         End If
         With e.Graphics
-            ' The rectangle starts on the clip area's last row and runs below it, so only its top
+            ' The rectangle starts on the control's last row and runs below it, so only its top
             ' edge is visible, as a single line along the bottom.
-            .DrawRectangle(New Pen(borderColor), New Rectangle(e.ClipRectangle.X, e.ClipRectangle.Y + e.ClipRectangle.Height - 1, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1))
+            Using borderPen As New Pen(borderColor)
+                .DrawRectangle(borderPen, New Rectangle(ClientRectangle.X, ClientRectangle.Y + ClientRectangle.Height - 1, ClientRectangle.Width - 1, ClientRectangle.Height - 1))
+            End Using
         End With
     End Sub
 

@@ -8,6 +8,7 @@ Partial Class frmChooseFolder
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
+        If disposing Then ilIcons.Dispose()
         MyBase.Dispose(disposing)
     End Sub
 

@@ -6,12 +6,11 @@ Partial Public Class frmMain
 
     Private Sub frmMain_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
-        ' Escape first collapses an expanded header box and restores btnDone as cancel button
-        ' instead of closing the dialog.
+        ' Escape first collapses an expanded header box, as a double-click does (label, list, panel
+        ' and form move back up and btnDone is cancel button again), instead of closing the dialog.
         If e.KeyCode = Keys.Escape And txtHeader.Height > txtHeader.MinimumSize.Height Then
             e.Handled = True
-            txtHeader.Height = txtHeader.MinimumSize.Height
-            Me.CancelButton = btnDone
+            txtHeader_DoubleClick(txtHeader, EventArgs.Empty)
         End If
 
     End Sub

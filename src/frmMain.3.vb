@@ -113,6 +113,8 @@ Partial Public Class frmMain
                                 Dim srcBounds As New Rectangle(0, 0, 16, 10)
                                 Dim DestBounds As New Rectangle(0, 3, 16, 10)
                                 gr.DrawImage(bm, DestBounds, srcBounds, GraphicsUnit.Pixel)
+                                gr.Dispose()
+                                bm.Dispose()
 
 
                                 Img = bm2
@@ -339,9 +341,9 @@ Partial Public Class frmMain
 
 
                 ' The filter uses the local short date format. Only appointments that start and
-                ' end inside the month match, so ones crossing the month's first or last day are
-                ' not read.
-                strFilter = "[Start] >= " & Quote(Format(dStart, "Short Date") & " 00:00") & " AND [End] <= " & Quote(Format(dEnd, "Short Date") & " 23:59")
+                ' end inside the month match (an all-day one on the last day ends at midnight
+                ' after it), so ones crossing the month's first or last day are not read.
+                strFilter = "[Start] >= " & Quote(Format(dStart, "Short Date") & " 00:00") & " AND [End] <= " & Quote(Format(dEnd.AddDays(1), "Short Date") & " 00:00")
 
 
                 objOLRest = objItems.Restrict(strFilter)
@@ -368,9 +370,11 @@ Partial Public Class frmMain
                             Cnt_Marked += 1
                         End If
 
+                        Marshal.ReleaseComObject(objAP) : objAP = Nothing
                         DoEvents()
                     Next
                 End If
+                If Not objOLRest Is Nothing Then Marshal.ReleaseComObject(objOLRest) : objOLRest = Nothing
             End If
 
             DoEvents()
@@ -394,7 +398,7 @@ Partial Public Class frmMain
             Call MsgBoxInfo(Cnt_Marked.ToString("###,###,###") & " Termin(e) markiert...", "", 0, Nothing, "", False)
         End If
 
-        y = Nothing
+        Marshal.ReleaseComObject(y) : y = Nothing
 
 
         If Not objItems Is Nothing Then Marshal.ReleaseComObject(objItems) : objItems = Nothing
@@ -569,7 +573,7 @@ Partial Public Class frmMain
         If CurrMode = "newmail" Then
             CurrHTML = strText
         Else
-            ' The clipboard gets the Windows HTML clipboard format: a header of character offsets,
+            ' The clipboard gets the Windows HTML clipboard format: a header of UTF-8 byte offsets,
             ' then the document. Each placeholder is ten characters long and is replaced by a
             ' ten-digit number, so the header keeps its length and offsets measured while
             ' placeholders remain still hold.
@@ -587,10 +591,10 @@ Partial Public Class frmMain
                 "StartFragment:cccccccccc" & vbNewLine & _
                 "EndFragment:dddddddddd" & vbNewLine), "0000000000"))
 
-            ' EndHTML is the length of the whole string, which includes the closing
+            ' EndHTML is the UTF-8 length of the whole string, which includes the closing
             ' "</BODY></HTML>". Only "aaaaaaaaaa" has been replaced at this point, which does not
             ' change the length.
-            strReturn = Replace(strReturn, "bbbbbbbbbb", Format(Len(strReturn), "0000000000"))
+            strReturn = Replace(strReturn, "bbbbbbbbbb", Format(System.Text.Encoding.UTF8.GetByteCount(strReturn), "0000000000"))
             ' StartFragment is the header plus "<HTML><BODY>" (12 characters), so 105 + 12 = 117.
             strReturn = Replace(strReturn, "cccccccccc", Format(Len("Version:1.0" & vbNewLine & _
                 "StartHTML:aaaaaaaaaa" & vbNewLine & _
@@ -599,9 +603,9 @@ Partial Public Class frmMain
                 "EndFragment:dddddddddd" & vbNewLine & _
                 "<HTML><BODY>"), "0000000000"))
 
-            ' EndFragment is 117 plus the length of strText. For example, a 4000-character
+            ' EndFragment is 117 plus the UTF-8 length of strText. For example, a 4000-byte
             ' calendar body gives 0000004117.
-            strReturn = Replace(strReturn, "dddddddddd", Format(Len("Version:1.0" & vbNewLine & _
+            strReturn = Replace(strReturn, "dddddddddd", Format(System.Text.Encoding.UTF8.GetByteCount("Version:1.0" & vbNewLine & _
                 "StartHTML:aaaaaaaaaa" & vbNewLine & _
                 "EndHTML:bbbbbbbbbb" & vbNewLine & _
                 "StartFragment:cccccccccc" & vbNewLine & _

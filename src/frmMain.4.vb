@@ -28,6 +28,7 @@ Partial Public Class frmMain
 
         ' A Tag left as Nothing converts to an empty string, so it counts as no URL.
         strCalUrl = CStr(frmInpiCal.Tag)
+        frmInpiCal.Dispose()
         If strCalUrl <> String.Empty Then
             strTitle = InpBoxEx("Bitte geben Sie eine Beschreibung des iCal-Kalenders ein:", txtTitel, "", eIcons.vbQuestion, "OK", "", False, "", False, False)
             If strTitle <> String.Empty Then
@@ -425,5 +426,6 @@ Partial Public Class frmMain
 
         nfoFrm = New frmInfoiCal
         nfoFrm.ShowDialog()
+        nfoFrm.Dispose()
     End Sub
 End Class

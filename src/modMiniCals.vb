@@ -122,15 +122,8 @@ Public Module modMiniCals
             modOBVATOSubs.DoEvents()
         Next ll
 
-        ' The last output index follows the highest-numbered calendar with InsertCalendar set: 2
-        ' for ucCal_3, 1 for ucCal_2, else 0.
-        If (ucCal_3.InsertCalendar) Then
-            CelPos = 2
-        ElseIf (ucCal_2.InsertCalendar) Then
-            CelPos = 1
-        Else
-            CelPos = 0
-        End If
+        ' The last output index is that of the last table built.
+        CelPos = lNums.Count - 1
 
         ' die Tabellen der Kalender nebeneinander anordnen
         CWP = ""
@@ -138,11 +131,11 @@ Public Module modMiniCals
             ' Header text is used for Outlook only; each line break starts a new paragraph.
             If strHeaderText <> "" Then
                 CWP = CWP & "<div>"
-                CWP = CWP + "<p>" + Replace(strHeaderText, vbNewLine, "<p>") + "<p><p>" & "</div>" & vbNewLine
+                CWP = CWP + "<p>" + Replace(Replace(strHeaderText, "'", "&#39;"), vbNewLine, "<p>") + "<p><p>" & "</div>" & vbNewLine
             End If
         End If
 
-        CWP = CWP & "<table border=0 cellpading=5 cellspacing=5>"
+        CWP = CWP & "<table border=0 cellpadding=5 cellspacing=5>"
         CWP = CWP & "<tr valign=top>"
         For ll = 0 To CelPos
             CWP = CWP & "<td>" & HTMLCode(ll) & "</td>" & vbNewLine
@@ -160,7 +153,7 @@ Public Module modMiniCals
         ' RefreshSelectediCalDates.
         For Each lName As String In iCalLegends.Keys
             CWP &= " | "
-            CWP &= "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(iCalLegends.Item(lName))) & ">g</font> = " & lName
+            CWP &= "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(iCalLegends.Item(lName))) & ">g</font> = " & Replace(lName, "'", "&#39;")
         Next
         CWP &= "</div>"
 
@@ -171,6 +164,10 @@ Public Module modMiniCals
                           "<B>DranoNia Monatskalender für " & GetApplicationName() & "</b></A></div><br><br>"
         End If
 
+        ' Apostrophe durch Anführungszeichen ersetzen; Kopftext und Legende tragen ihre als &#39;,
+        ' die Unterschrift bleibt unverändert
+        CWP = Replace(CWP, "'", Chr(34))
+
         ' Unterschrift anhängen
         If c = "Outlook" And (strSig <> "") Then
             If DoProto Then
@@ -180,13 +177,10 @@ Public Module modMiniCals
             CWP = CWP & "<br>" & strSig
         End If
 
-        ' Apostrophe durch Anführungszeichen ersetzen
-        CWP = Replace(CWP, "'", Chr(34))
-
         ' für Testzwecke ausgeben
         If DoProto Then
-            ' This copy is taken after apostrophes, including those in the header text and
-            ' signature, became double quotes, but before the umlauts are replaced.
+            ' This copy is taken after the apostrophes of the generated code became double quotes,
+            ' but before the umlauts are replaced.
             SaveTextFile(CWP, AppDataPath() & "tmp.htm", Nothing)
         End If
 

@@ -56,12 +56,12 @@ Namespace Redemption
             End Get
         End Property
 
-        ''' <summary>Pastes the fragment between the StartFragment and EndFragment offsets.</summary>
+        ''' <summary>Pastes the fragment between the StartFragment and EndFragment offsets, counted in UTF-8 bytes.</summary>
         Public Sub Paste()
             Dim strData = Clipboard.GetText(TextDataFormat.Html)
             Dim intStart = CInt(Regex.Match(strData, "StartFragment:(\d+)").Groups(1).Value)
             Dim intEnd = CInt(Regex.Match(strData, "EndFragment:(\d+)").Groups(1).Value)
-            objInspector.InsertHTML(strData.Substring(intStart, intEnd - intStart))
+            objInspector.InsertHTML(Text.Encoding.UTF8.GetString(Text.Encoding.UTF8.GetBytes(strData), intStart, intEnd - intStart))
         End Sub
     End Class
 

@@ -199,6 +199,23 @@ Public Class CalendarTests
              End Sub)
     End Sub
 
+    <Fact> Public Sub EscapeCollapsesExpandedHeaderBoxWithLabelListPanelAndForm()
+        OnUI(Sub()
+                 Dim objHost = StartHost()
+                 Dim f = OpenMain(objHost.pnlRibbon, "Nachricht mit Monatskalendern")
+                 Dim fnLayout = Function() {f.txtHeader.Height, f.lblSigTXT.Top, f.clSig.Top, f.tlpMailConent.Height, f.Height}
+                 Dim intBefore = fnLayout()
+                 Raise(f.txtHeader, "OnDoubleClick", EventArgs.Empty)
+                 Assert.Null(f.CancelButton)
+                 Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+                 Dim intAfter = fnLayout()
+                 objHost.Close()
+
+                 Assert.Equal(intBefore, intAfter)
+                 Assert.Same(f.btnDone, f.CancelButton)
+             End Sub)
+    End Sub
+
     <Fact> Public Sub HtmlTablesFollowMonthOrderNotCalendarOrder()
         OnUI(Sub()
                  Dim objHost = StartHost()
@@ -225,18 +242,21 @@ Public Class CalendarTests
                  objInsp.txtBody.SelectionStart = 8
                  Dim f = OpenMain(InspRibbon(objInsp), "Monatskalender einfügen")
                  Assert.Equal("Einfügen", f.btnOK.Text)
+                 iCalLegends("Straßenfest") = Color.Red
                  Dim strCals = GetHTMLCode(f.ucCal_1, f.ucCal_2, f.ucCal_3, "", "")
                  f.btnOK.PerformClick()
                  Assert.True(WaitFor(Function() objInsp.CurrentItem.HTMLBody.Length > 16))
+                 iCalLegends.Clear()
                  Assert.Equal("<p>A</p>" & strCals & "<p>B</p>", objInsp.CurrentItem.HTMLBody)
 
-                 ' the clipboard's HTML format: header offsets framing the document and the fragment
+                 ' the clipboard's HTML format: header offsets in UTF-8 bytes framing the document and the fragment
                  Dim strClip = Clipboard.GetText(TextDataFormat.Html)
+                 Dim bytClip = Text.Encoding.UTF8.GetBytes(strClip)
                  Dim fnOffset = Function(strKey As String) CInt(Regex.Match(strClip, strKey & ":(\d{10})").Groups(1).Value)
                  Assert.StartsWith("Version:1.0" & vbNewLine & "StartHTML:", strClip)
                  Assert.StartsWith("<HTML><BODY>", strClip.Substring(fnOffset("StartHTML")))
-                 Assert.Equal(strClip.Length, fnOffset("EndHTML"))
-                 Assert.Equal(strCals, strClip.Substring(fnOffset("StartFragment"), fnOffset("EndFragment") - fnOffset("StartFragment")))
+                 Assert.Equal(bytClip.Length, fnOffset("EndHTML"))
+                 Assert.Equal(strCals, Text.Encoding.UTF8.GetString(bytClip, fnOffset("StartFragment"), fnOffset("EndFragment") - fnOffset("StartFragment")))
                  Assert.EndsWith("</BODY></HTML>", strClip)
 
                  objInsp.txtBody.SelectionStart = 0

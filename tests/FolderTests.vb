@@ -150,6 +150,11 @@ Public Class FolderTests
                      Assert.Contains("...", lblPath.Text)
                      Assert.EndsWith("Signaturen", lblPath.Text)
                      Assert.InRange(TextRenderer.MeasureText(lblPath.Text, lblPath.Font).Width, 1, lblPath.Width)
+                     ' a repaint of the upper half alone still draws the separator on the label's bottom row
+                     Using bmpLabel As New Bitmap(lblPath.Width, lblPath.Height), g = Graphics.FromImage(bmpLabel)
+                         Raise(lblPath, "OnPaint", New PaintEventArgs(g, New Rectangle(0, 0, lblPath.Width, lblPath.Height \ 2)))
+                         Assert.Equal(Color.Blue.ToArgb(), bmpLabel.GetPixel(lblPath.Width \ 2, lblPath.Height - 1).ToArgb())
+                     End Using
 
                      Raise(CurrForm.btnOpenSigFolder, "OnClick", EventArgs.Empty)
                      Assert.Equal({strChosen}, OpenedURLs())
