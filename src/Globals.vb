@@ -10,7 +10,7 @@ Public Module Globals
     ''' <summary>
     ''' Sprache der Oberfläche, 0 = Deutsch (ciDE).
     ''' </summary>
-    Public CurrLang As Integer = 0
+    Public CurrLang As Integer = ciDE
     Public DoProto As Boolean = False
     Public DoSounds As Boolean = True
 

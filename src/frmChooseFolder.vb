@@ -19,7 +19,7 @@ Public Class frmChooseFolder
         ' still checked.
         On Error Resume Next
 
-        Dim strAppdataFolder As String
+        Dim strFolder As String
         Dim strPath As String
         Dim intCount As Integer
 
@@ -33,9 +33,9 @@ Public Class frmChooseFolder
         ttForm.SetToolTip(txtSelectedPath, IIf(CurrLang = ciDE, "Pfad eingeben oder einfügen und Return drücken", "Enter or paste path and press return"))
 
         ' This is the My Documents folder, which the disk/network entry opens.
-        strAppdataFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments.ToString
+        strFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments
 
-        clSaveAt.Items.Add(New ImageComboBoxItem(IIf(CurrLang = ciDE, "Festplatte/Netzwerk", "Harddisk/Network"), ilIcons.Images("LocalFolder"), strAppdataFolder))
+        clSaveAt.Items.Add(New ImageComboBoxItem(IIf(CurrLang = ciDE, "Festplatte/Netzwerk", "Harddisk/Network"), ilIcons.Images("LocalFolder"), strFolder))
 
         strPath = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\DropBox", "InstallPath", ""))
         If strPath <> "" Then
@@ -43,37 +43,37 @@ Public Class frmChooseFolder
             ' is added only if the shortcut resolves to an existing directory.
             strPath = Path.Combine(Environ("UserProfile"), "Links\Dropbox.lnk")
             If File.Exists(strPath) Then
-                strAppdataFolder = ResolveLink(strPath)
+                strFolder = ResolveLink(strPath)
             Else
-                strAppdataFolder = ""
+                strFolder = ""
             End If
 
-            If Directory.Exists(strAppdataFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("DropBox", ilIcons.Images("DropBox"), strAppdataFolder))
+            If Directory.Exists(strFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("DropBox", ilIcons.Images("DropBox"), strFolder))
         End If
 
         ' The SkyDrive and OneDrive keys are both checked, and each found folder is listed as
         ' "OneDrive".
         strPath = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\SkyDrive", "Version", ""))
         If strPath <> "" Then
-            strAppdataFolder = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\SkyDrive", "UserFolder", ""))
-            If strAppdataFolder = "" Then strAppdataFolder = AddSlash(Environ("USERPROFILE")) & "SkyDrive"
+            strFolder = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\SkyDrive", "UserFolder", ""))
+            If strFolder = "" Then strFolder = AddSlash(Environ("USERPROFILE")) & "SkyDrive"
 
-            If Directory.Exists(strAppdataFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("OneDrive", ilIcons.Images("OneDrive"), strAppdataFolder))
+            If Directory.Exists(strFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("OneDrive", ilIcons.Images("OneDrive"), strFolder))
         End If
 
         strPath = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\OneDrive", "Version", ""))
         If strPath <> "" Then
-            strAppdataFolder = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\OneDrive", "UserFolder", ""))
-            If strAppdataFolder = "" Then strAppdataFolder = AddSlash(Environ("USERPROFILE")) & "OneDrive"
+            strFolder = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\OneDrive", "UserFolder", ""))
+            If strFolder = "" Then strFolder = AddSlash(Environ("USERPROFILE")) & "OneDrive"
 
-            If Directory.Exists(strAppdataFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("OneDrive", ilIcons.Images("OneDrive"), strAppdataFolder))
+            If Directory.Exists(strFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("OneDrive", ilIcons.Images("OneDrive"), strFolder))
         End If
 
         strPath = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Google\Drive", "Installed", ""))
         ' The Installed value is compared case-insensitively with "true".
         If LCase(strPath) = "true" Then
-            strAppdataFolder = AddSlash(Environ("USERPROFILE")) & "Google Drive"
-            If Directory.Exists(strAppdataFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("GDrive", ilIcons.Images("GDrive"), strAppdataFolder))
+            strFolder = AddSlash(Environ("USERPROFILE")) & "Google Drive"
+            If Directory.Exists(strFolder) Then clSaveAt.Items.Add(New ImageComboBoxItem("GDrive", ilIcons.Images("GDrive"), strFolder))
         End If
 
         ' If no entry's folder is a prefix of the start folder, the disk/network entry stays

@@ -25,9 +25,8 @@ Public Class frmInputiCal
     Private Sub btnOK_Click(sender As System.Object, e As System.EventArgs) Handles btnOK.Click
         ' Dieser Button wurde geklickt, es wurde dieser Text eingetragen
         On Error Resume Next
-        Dim strTmp As String = Me.txtInput.Text
         ' Text is handed back exactly as typed, untrimmed.
-        Me.Tag = strTmp
+        Me.Tag = Me.txtInput.Text
         Me.Close()
     End Sub
 End Class

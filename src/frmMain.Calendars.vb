@@ -10,9 +10,7 @@ Partial Public Class frmMain
         Dim strBLKT As String = ""
         Dim theBLKT As String = ""
         Dim theTag As String
-        Dim strTitle As String = "Bundesland"
         Dim arrKKZ = Nothing
-        Dim theImage As Image = My.Resources.Germany_24
 
         Dim Img As Image = Nothing
 
@@ -50,8 +48,6 @@ Partial Public Class frmMain
                 Case "DE"
                     arrKKZ = arrBLKuerzelDE
                     CurrCountryName = "Deutschland"
-                    strTitle = "Bundesland"
-                    theImage = My.Resources.Germany_16
                     dbtnFeiertage.Text = "Deutschland"
                     lBundeslandKanton.Text = "Bundesland:"
 
@@ -59,16 +55,12 @@ Partial Public Class frmMain
                 Case "AT"
                     arrKKZ = arrBLKuerzelAT
                     CurrCountryName = "Österreich"
-                    strTitle = "Bundesland"
-                    theImage = My.Resources.Austria_16
                     dbtnFeiertage.Text = "Österreich"
                     lBundeslandKanton.Text = "Bundesland:"
 
                 Case "CH"
                     arrKKZ = arrKTKuerzelCH
                     CurrCountryName = "Schweiz"
-                    strTitle = "Kanton"
-                    theImage = My.Resources.Switzerland_16
                     dbtnFeiertage.Text = "Schweiz"
                     lBundeslandKanton.Text = "Kanton:"
 
@@ -163,7 +155,6 @@ Partial Public Class frmMain
             ttForm.SetToolTip(cbFeiertage, "Feiertage für: " & CurrCountryName)
             ttForm.SetToolTip(cbFerien, "Ferien für: " & theBLKT)
 
-            ttForm.SetToolTip(cbFeiertage, "Feiertage für: " & CurrCountryName)
             ttForm.SetToolTip(dbtnFerien, "Ferien für: " & theBLKT)
 
             ' The button text breaks after each hyphen. For example, "Baden-Württemberg" is shown
@@ -207,7 +198,7 @@ Partial Public Class frmMain
 
     Private Sub cmsBLKT_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles cmsBLKT.ItemClicked
         Dim blkt As String
-        Dim ftrs As String
+        Dim blktCode As String
 
         On Error Resume Next
         DoEvents()
@@ -245,8 +236,8 @@ Partial Public Class frmMain
 
             blkt = e.ClickedItem.Text
             ' In this menu the Tag holds the region code and the Text holds the display name.
-            ftrs = e.ClickedItem.Tag
-            CurrBLKT = ftrs
+            blktCode = e.ClickedItem.Tag
+            CurrBLKT = blktCode
 
             cbFerien.Image = e.ClickedItem.Image
 
@@ -268,14 +259,14 @@ Partial Public Class frmMain
 
             Call FeiertageLaden(CurrCountry, CurrYear, False)
             Call FerienLaden(CurrCountry)
-            strInclFTs = GetInclFTs(ftrs) & ";"
+            strInclFTs = GetInclFTs(blktCode) & ";"
 
             If cbFerien.Checked Or cbFeiertage.Checked Then
 
 
-                ucCal_1.CountryCode = CurrCountry & "-" & ftrs
-                ucCal_2.CountryCode = CurrCountry & "-" & ftrs
-                ucCal_3.CountryCode = CurrCountry & "-" & ftrs
+                ucCal_1.CountryCode = CurrCountry & "-" & blktCode
+                ucCal_2.CountryCode = CurrCountry & "-" & blktCode
+                ucCal_3.CountryCode = CurrCountry & "-" & blktCode
 
 
             End If
@@ -284,7 +275,7 @@ Partial Public Class frmMain
             ' is reused for them.
             Call SaveSetting("DranoNia", "OlMonatsKal", CurrCountry & "/BLKT", blkt)
 
-            blkt = GetInclFTs(ftrs)
+            blkt = GetInclFTs(blktCode)
 
             Call SaveSetting("DranoNia", "OlMonatsKal", CurrCountry & "/InclFTs", blkt)
 
@@ -301,13 +292,11 @@ Partial Public Class frmMain
     Private Sub btnAppsFromOutl_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAppsFromOutl.Click
         Dim theDate As Date
 
-        Dim arrDurations As New List(Of stDurations)
-
 
         Dim ucCals() As ucCalender = {ucCal_1, ucCal_2, ucCal_3}
 
-        Dim y = gobjOutlook.GetNamespace("MAPI").GetDefaultFolder(Outlook.OlDefaultFolders.olFolderCalendar)
-        Dim objItems As Outlook.Items = y.Items
+        Dim objCalFolder = gobjOutlook.GetNamespace("MAPI").GetDefaultFolder(Outlook.OlDefaultFolders.olFolderCalendar)
+        Dim objItems As Outlook.Items = objCalFolder.Items
 
         Dim objOLRest As Outlook.Items = Nothing
         Dim objAP As Outlook.AppointmentItem = Nothing
@@ -398,7 +387,7 @@ Partial Public Class frmMain
             Call MsgBoxInfo(Cnt_Marked.ToString("###,###,###") & " Termin(e) markiert...", "", 0, Nothing, "", False)
         End If
 
-        Marshal.ReleaseComObject(y) : y = Nothing
+        Marshal.ReleaseComObject(objCalFolder) : objCalFolder = Nothing
 
 
         If Not objItems Is Nothing Then Marshal.ReleaseComObject(objItems) : objItems = Nothing
@@ -552,7 +541,6 @@ Partial Public Class frmMain
 
 
     Private Sub btnOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-        Dim strWhat As String = GetApplicationName()
         Dim strText As String = ""
         Dim strReturn As String
 

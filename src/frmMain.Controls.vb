@@ -60,9 +60,9 @@ Partial Class frmMain
     Friend WithEvents tlpMailTop As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lblMailHeading As System.Windows.Forms.Label
     Friend WithEvents picLeft_1 As System.Windows.Forms.PictureBox
-    Friend WithEvents tlpMailConent As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents tlpMailConentTop As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents lblMailConent As System.Windows.Forms.Label
-    Friend WithEvents pbMailConent As System.Windows.Forms.PictureBox
-    Friend WithEvents pnlMailConent As System.Windows.Forms.Panel
+    Friend WithEvents tlpMailContent As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tlpMailContentTop As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents lblMailContent As System.Windows.Forms.Label
+    Friend WithEvents pbMailContent As System.Windows.Forms.PictureBox
+    Friend WithEvents pnlMailContent As System.Windows.Forms.Panel
 End Class

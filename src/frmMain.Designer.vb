@@ -34,11 +34,11 @@ Partial Class frmMain
         Me.lblSigPath = New TalriTia.BorderedLabel()
         Me.regMain = New System.Windows.Forms.TabControl()
         Me.pgMain = New System.Windows.Forms.TabPage()
-        Me.tlpMailConent = New System.Windows.Forms.TableLayoutPanel()
-        Me.tlpMailConentTop = New System.Windows.Forms.TableLayoutPanel()
-        Me.lblMailConent = New System.Windows.Forms.Label()
-        Me.pbMailConent = New System.Windows.Forms.PictureBox()
-        Me.pnlMailConent = New System.Windows.Forms.Panel()
+        Me.tlpMailContent = New System.Windows.Forms.TableLayoutPanel()
+        Me.tlpMailContentTop = New System.Windows.Forms.TableLayoutPanel()
+        Me.lblMailContent = New System.Windows.Forms.Label()
+        Me.pbMailContent = New System.Windows.Forms.PictureBox()
+        Me.pnlMailContent = New System.Windows.Forms.Panel()
         Me.lblSigTXT = New System.Windows.Forms.Label()
         Me.clSig = New TalriTia.MyImageComboBox()
         Me.tlpiCal = New System.Windows.Forms.TableLayoutPanel()
@@ -89,10 +89,10 @@ Partial Class frmMain
         CType(Me.pbiCalInfo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.regMain.SuspendLayout()
         Me.pgMain.SuspendLayout()
-        Me.tlpMailConent.SuspendLayout()
-        Me.tlpMailConentTop.SuspendLayout()
-        CType(Me.pbMailConent, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.pnlMailConent.SuspendLayout()
+        Me.tlpMailContent.SuspendLayout()
+        Me.tlpMailContentTop.SuspendLayout()
+        CType(Me.pbMailContent, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlMailContent.SuspendLayout()
         Me.tlpiCal.SuspendLayout()
         Me.tlpiCalTop.SuspendLayout()
         CType(Me.pbiCalDates, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -436,7 +436,7 @@ Partial Class frmMain
         '
         'pgMain
         '
-        Me.pgMain.Controls.Add(Me.tlpMailConent)
+        Me.pgMain.Controls.Add(Me.tlpMailContent)
         Me.pgMain.Controls.Add(Me.tlpiCal)
         Me.pgMain.Controls.Add(Me.tlpHolidays)
         Me.pgMain.Controls.Add(Me.tlpDates)
@@ -447,87 +447,87 @@ Partial Class frmMain
         Me.pgMain.Text = "Monatskalender einrichten"
         Me.pgMain.UseVisualStyleBackColor = True
         '
-        'tlpMailConent
+        'tlpMailContent
         '
-        Me.tlpMailConent.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
-        Me.tlpMailConent.ColumnCount = 1
-        Me.tlpMailConent.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.tlpMailConent.Controls.Add(Me.tlpMailConentTop, 0, 0)
-        Me.tlpMailConent.Controls.Add(Me.pnlMailConent, 0, 1)
-        Me.tlpMailConent.Location = New System.Drawing.Point(3, 410)
-        Me.tlpMailConent.Name = "tlpMailConent"
-        Me.tlpMailConent.RowCount = 2
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.tlpMailConent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
-        Me.tlpMailConent.Size = New System.Drawing.Size(806, 183)
-        Me.tlpMailConent.TabIndex = 15
+        Me.tlpMailContent.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.tlpMailContent.ColumnCount = 1
+        Me.tlpMailContent.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.tlpMailContent.Controls.Add(Me.tlpMailContentTop, 0, 0)
+        Me.tlpMailContent.Controls.Add(Me.pnlMailContent, 0, 1)
+        Me.tlpMailContent.Location = New System.Drawing.Point(3, 410)
+        Me.tlpMailContent.Name = "tlpMailContent"
+        Me.tlpMailContent.RowCount = 2
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.tlpMailContent.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 20.0!))
+        Me.tlpMailContent.Size = New System.Drawing.Size(806, 183)
+        Me.tlpMailContent.TabIndex = 15
         '
-        'tlpMailConentTop
+        'tlpMailContentTop
         '
-        Me.tlpMailConentTop.BackColor = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(246, Byte), Integer))
-        Me.tlpMailConentTop.ColumnCount = 2
-        Me.tlpMailConentTop.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
-        Me.tlpMailConentTop.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.tlpMailConentTop.Controls.Add(Me.lblMailConent, 1, 0)
-        Me.tlpMailConentTop.Controls.Add(Me.pbMailConent, 0, 0)
-        Me.tlpMailConentTop.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.tlpMailConentTop.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer))
-        Me.tlpMailConentTop.Location = New System.Drawing.Point(0, 0)
-        Me.tlpMailConentTop.Margin = New System.Windows.Forms.Padding(0)
-        Me.tlpMailConentTop.Name = "tlpMailConentTop"
-        Me.tlpMailConentTop.RowCount = 1
-        Me.tlpMailConentTop.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
-        Me.tlpMailConentTop.Size = New System.Drawing.Size(806, 32)
-        Me.tlpMailConentTop.TabIndex = 0
+        Me.tlpMailContentTop.BackColor = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(228, Byte), Integer), CType(CType(246, Byte), Integer))
+        Me.tlpMailContentTop.ColumnCount = 2
+        Me.tlpMailContentTop.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
+        Me.tlpMailContentTop.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.tlpMailContentTop.Controls.Add(Me.lblMailContent, 1, 0)
+        Me.tlpMailContentTop.Controls.Add(Me.pbMailContent, 0, 0)
+        Me.tlpMailContentTop.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tlpMailContentTop.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer))
+        Me.tlpMailContentTop.Location = New System.Drawing.Point(0, 0)
+        Me.tlpMailContentTop.Margin = New System.Windows.Forms.Padding(0)
+        Me.tlpMailContentTop.Name = "tlpMailContentTop"
+        Me.tlpMailContentTop.RowCount = 1
+        Me.tlpMailContentTop.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 32.0!))
+        Me.tlpMailContentTop.Size = New System.Drawing.Size(806, 32)
+        Me.tlpMailContentTop.TabIndex = 0
         '
-        'lblMailConent
+        'lblMailContent
         '
-        Me.lblMailConent.AutoSize = True
-        Me.lblMailConent.BackColor = System.Drawing.Color.Transparent
-        Me.lblMailConent.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.lblMailConent.Font = New System.Drawing.Font("Segoe UI Semibold", 11.25!)
-        Me.lblMailConent.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer))
-        Me.lblMailConent.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.lblMailConent.Location = New System.Drawing.Point(37, 5)
-        Me.lblMailConent.Margin = New System.Windows.Forms.Padding(5)
-        Me.lblMailConent.Name = "lblMailConent"
-        Me.lblMailConent.Size = New System.Drawing.Size(764, 22)
-        Me.lblMailConent.TabIndex = 0
-        Me.lblMailConent.Text = "Inhalt der E-Mail festlegen"
-        Me.lblMailConent.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblMailContent.AutoSize = True
+        Me.lblMailContent.BackColor = System.Drawing.Color.Transparent
+        Me.lblMailContent.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lblMailContent.Font = New System.Drawing.Font("Segoe UI Semibold", 11.25!)
+        Me.lblMailContent.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer), CType(CType(38, Byte), Integer))
+        Me.lblMailContent.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.lblMailContent.Location = New System.Drawing.Point(37, 5)
+        Me.lblMailContent.Margin = New System.Windows.Forms.Padding(5)
+        Me.lblMailContent.Name = "lblMailContent"
+        Me.lblMailContent.Size = New System.Drawing.Size(764, 22)
+        Me.lblMailContent.TabIndex = 0
+        Me.lblMailContent.Text = "Inhalt der E-Mail festlegen"
+        Me.lblMailContent.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'pbMailConent
+        'pbMailContent
         '
-        Me.pbMailConent.BackColor = System.Drawing.Color.Transparent
-        Me.pbMailConent.Image = CType(resources.GetObject("pbMailConent.Image"), System.Drawing.Image)
-        Me.pbMailConent.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.pbMailConent.Location = New System.Drawing.Point(4, 4)
-        Me.pbMailConent.Margin = New System.Windows.Forms.Padding(4)
-        Me.pbMailConent.Name = "pbMailConent"
-        Me.pbMailConent.Size = New System.Drawing.Size(24, 24)
-        Me.pbMailConent.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
-        Me.pbMailConent.TabIndex = 1
-        Me.pbMailConent.TabStop = False
+        Me.pbMailContent.BackColor = System.Drawing.Color.Transparent
+        Me.pbMailContent.Image = CType(resources.GetObject("pbMailContent.Image"), System.Drawing.Image)
+        Me.pbMailContent.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.pbMailContent.Location = New System.Drawing.Point(4, 4)
+        Me.pbMailContent.Margin = New System.Windows.Forms.Padding(4)
+        Me.pbMailContent.Name = "pbMailContent"
+        Me.pbMailContent.Size = New System.Drawing.Size(24, 24)
+        Me.pbMailContent.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.pbMailContent.TabIndex = 1
+        Me.pbMailContent.TabStop = False
         '
-        'pnlMailConent
+        'pnlMailContent
         '
-        Me.pnlMailConent.AutoSize = True
-        Me.pnlMailConent.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
-        Me.pnlMailConent.Controls.Add(Me.cbInsHeaderText)
-        Me.pnlMailConent.Controls.Add(Me.txtHeader)
-        Me.pnlMailConent.Controls.Add(Me.lblSigTXT)
-        Me.pnlMailConent.Controls.Add(Me.clSig)
-        Me.pnlMailConent.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.pnlMailConent.Location = New System.Drawing.Point(3, 35)
-        Me.pnlMailConent.Name = "pnlMailConent"
-        Me.pnlMailConent.Size = New System.Drawing.Size(800, 145)
-        Me.pnlMailConent.TabIndex = 1
+        Me.pnlMailContent.AutoSize = True
+        Me.pnlMailContent.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.pnlMailContent.Controls.Add(Me.cbInsHeaderText)
+        Me.pnlMailContent.Controls.Add(Me.txtHeader)
+        Me.pnlMailContent.Controls.Add(Me.lblSigTXT)
+        Me.pnlMailContent.Controls.Add(Me.clSig)
+        Me.pnlMailContent.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlMailContent.Location = New System.Drawing.Point(3, 35)
+        Me.pnlMailContent.Name = "pnlMailContent"
+        Me.pnlMailContent.Size = New System.Drawing.Size(800, 145)
+        Me.pnlMailContent.TabIndex = 1
         '
         'lblSigTXT
         '
@@ -1200,13 +1200,13 @@ Partial Class frmMain
         CType(Me.pbiCalInfo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.regMain.ResumeLayout(False)
         Me.pgMain.ResumeLayout(False)
-        Me.tlpMailConent.ResumeLayout(False)
-        Me.tlpMailConent.PerformLayout()
-        Me.tlpMailConentTop.ResumeLayout(False)
-        Me.tlpMailConentTop.PerformLayout()
-        CType(Me.pbMailConent, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.pnlMailConent.ResumeLayout(False)
-        Me.pnlMailConent.PerformLayout()
+        Me.tlpMailContent.ResumeLayout(False)
+        Me.tlpMailContent.PerformLayout()
+        Me.tlpMailContentTop.ResumeLayout(False)
+        Me.tlpMailContentTop.PerformLayout()
+        CType(Me.pbMailContent, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlMailContent.ResumeLayout(False)
+        Me.pnlMailContent.PerformLayout()
         Me.tlpiCal.ResumeLayout(False)
         Me.tlpiCal.PerformLayout()
         Me.tlpiCalTop.ResumeLayout(False)

@@ -114,13 +114,12 @@ Partial Public Class frmMain
     Public Sub InitDialog(strMode As String)
 
         Dim strValue As String
-        Dim yp As Integer = Me.Height
 
         On Error Resume Next
 
         CurrMode = strMode
 
-        tlpMailConent.Visible = False
+        tlpMailContent.Visible = False
 
         ' Shrinking the form by the hidden mail-content panel happens only on the first call,
         ' because InitDialog can run again on the same form. Example: Height 600, panel 200, top
@@ -128,7 +127,7 @@ Partial Public Class frmMain
         If Not InitDone Then
             InitDone = True
 
-            Me.Height = yp - (tlpMailConent.Height + tlpMailConent.Margin.Top)
+            Me.Height -= tlpMailContent.Height + tlpMailContent.Margin.Top
         End If
 
         ttForm.SetToolTip(btnOK, "Monatskalender in Nachricht einfügen")
@@ -189,7 +188,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btnChooseXXXFolder_Click(sender As Object, e As EventArgs) Handles btnChooseSigFolder.Click, lblSigPath.Click
+    Private Sub btnChooseSigFolder_Click(sender As Object, e As EventArgs) Handles btnChooseSigFolder.Click, lblSigPath.Click
 
         Dim strNewFolder As String
         Dim strText As String = ""
@@ -220,7 +219,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub btnOpenXXXFolder_Click(sender As Object, e As EventArgs) Handles btnOpenSigFolder.Click
+    Private Sub btnOpenSigFolder_Click(sender As Object, e As EventArgs) Handles btnOpenSigFolder.Click
 
         Dim strPath As String = ""
 
@@ -268,7 +267,7 @@ Partial Public Class frmMain
             End With
             lblSigTXT.Location = New Point(lblSigTXT.Location.X, lblSigTXT.Location.Y - 300)
             clSig.Location = New Point(clSig.Location.X, clSig.Location.Y - 300)
-            With tlpMailConent
+            With tlpMailContent
                 .Height -= 300
             End With
             Me.Height -= 300
@@ -280,7 +279,7 @@ Partial Public Class frmMain
             txtHeader.Height = txtHeader.MinimumSize.Height
             lblSigTXT.Location = New Point(lblSigTXT.Location.X, lblSigTXT.Location.Y + 300)
             clSig.Location = New Point(clSig.Location.X, clSig.Location.Y + 300)
-            With tlpMailConent
+            With tlpMailContent
                 .Height += 300
             End With
             Me.Height += 300
@@ -306,7 +305,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cbFerien_Click(sender As Object, e As EventArgs) Handles cbFerien.CheckedChanged
+    Private Sub cbFerien_CheckedChanged(sender As Object, e As EventArgs) Handles cbFerien.CheckedChanged
 
         ' Changes made during startup or while the form is hidden are not passed on to the
         ' calendars.
@@ -318,7 +317,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cbFeiertage_Click(sender As Object, e As EventArgs) Handles cbFeiertage.CheckedChanged
+    Private Sub cbFeiertage_CheckedChanged(sender As Object, e As EventArgs) Handles cbFeiertage.CheckedChanged
 
         If Startup Or Not Visible Then Exit Sub
 

@@ -18,7 +18,7 @@ Partial Public Class frmMain
         Dim strCalUrl As String = String.Empty
         Dim strTitle As String = String.Empty
 
-        Dim hWasHere As DataGridViewRow = Nothing
+        Dim hRow As DataGridViewRow = Nothing
         Dim iCalRow As Integer = -1
 
         Dim ie As Integer
@@ -49,22 +49,22 @@ Partial Public Class frmMain
                     End If
 
 
-                    hWasHere = dgviCalendars.Rows(iCalRow)
+                    hRow = dgviCalendars.Rows(iCalRow)
                     ' Element 0 is taken and a random colour appended in its place, so iCalColors
                     ' does not run empty here.
-                    hWasHere.Cells(dgvcDateColor.Index).Style.BackColor = iCalColors(0)
+                    hRow.Cells(dgvcDateColor.Index).Style.BackColor = iCalColors(0)
                     iCalColors.RemoveAt(0)
                     iCalColors.Add(GetRandomColor)
 
-                    hWasHere.Cells(dgvcDateURL.Index).Value = strCalUrl
-                    hWasHere.Cells(dgvcDateipfad.Index).Value = GetFileNameOfiCal(strCalUrl)
-                    hWasHere.Cells(dgvcDateTitle.Index).Value = strTitle
+                    hRow.Cells(dgvcDateURL.Index).Value = strCalUrl
+                    hRow.Cells(dgvcDateipfad.Index).Value = GetFileNameOfiCal(strCalUrl)
+                    hRow.Cells(dgvcDateTitle.Index).Value = strTitle
 
                     ' Kalenderdaten extrahieren und abspeichern
-                    If Not (AddiCalDates(iCalRow, IO.Path.Combine(AppDataPath, "iCal", hWasHere.Cells(dgvcDateipfad.Index).Value))) Then
+                    If Not (AddiCalDates(iCalRow, IO.Path.Combine(AppDataPath, "iCal", hRow.Cells(dgvcDateipfad.Index).Value))) Then
                         ' A calendar whose dates could not be read is dropped again, also when it
                         ' filled a reused empty row.
-                        dgviCalendars.Rows.Remove(hWasHere)
+                        dgviCalendars.Rows.Remove(hRow)
                     Else
                         ' Checking the row raises CellValueChanged, which rebuilds the marks
                         ' unless Startup is set; EndEdit first, or a checkbox left in edit mode reverts it.
@@ -183,7 +183,7 @@ Partial Public Class frmMain
     ''' row kept; rows whose dates cannot be read are removed.
     ''' </summary>
     Private Sub UpdateiCalCalendars()
-        Dim lstRevmoveicalRows As New List(Of DataGridViewRow)
+        Dim lstRemoveiCalRows As New List(Of DataGridViewRow)
 
         btnUpdateCalendar.Enabled = (GetCurrentRowCount() > 0)
         btnRemoveCalendar.Enabled = (GetCurrentRowCount() > 0)
@@ -204,7 +204,7 @@ Partial Public Class frmMain
                     If Not (AddiCalDates(hRow.Index, IO.Path.Combine(AppDataPath, "iCal", hRow.Cells(dgvcDateipfad.Index).Value))) Then
                         ' Collected and removed after the loop, because Rows is being enumerated
                         ' here.
-                        lstRevmoveicalRows.Add(hRow)
+                        lstRemoveiCalRows.Add(hRow)
                     End If
                 End If
             Catch ex As Exception
@@ -214,7 +214,7 @@ Partial Public Class frmMain
         Next
 
         ' alle Kalender, die nicht nutzbar waren, löschen
-        For Each hRow As DataGridViewRow In lstRevmoveicalRows
+        For Each hRow As DataGridViewRow In lstRemoveiCalRows
             RemoveiCalDates(hRow.Index, True)
             dgviCalendars.Rows.Remove(hRow)
         Next
@@ -244,15 +244,15 @@ Partial Public Class frmMain
     ''' is derived from the URL again on loading.
     ''' </summary>
     Private Sub SaveiCalDefinitions()
-        Dim iCalDefinitinRoot As XElement
-        Dim definitinRoot As XElement
+        Dim iCalDefinitionRoot As XElement
+        Dim definitionRoot As XElement
         Dim xd As XDocument
         Dim strPath As String
 
         xd = New XDocument(New XDeclaration("1.0", "utf-8", "true"))
-        iCalDefinitinRoot = New XElement("iCalDefinitions")
+        iCalDefinitionRoot = New XElement("iCalDefinitions")
 
-        definitinRoot = Nothing
+        definitionRoot = Nothing
 
         strPath = IO.Path.Combine(AppDataPath, "iCalDefinitions.xml")
 
@@ -261,14 +261,14 @@ Partial Public Class frmMain
                 Continue For
             End If
 
-            definitinRoot = New XElement("Definition",
+            definitionRoot = New XElement("Definition",
                                          New XElement("Title", hRow.Cells(dgvcDateTitle.Index).Value),
                                          New XElement("Color", hRow.Cells(dgvcDateColor.Index).Style.BackColor.ToArgb),
                                          New XElement("URL", hRow.Cells(dgvcDateURL.Index).Value))
-            iCalDefinitinRoot.Add(definitinRoot)
+            iCalDefinitionRoot.Add(definitionRoot)
         Next
 
-        xd.Add(iCalDefinitinRoot)
+        xd.Add(iCalDefinitionRoot)
 
         xd.Save(strPath)
 
@@ -302,12 +302,12 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        For Each tag As XElement In xlMainElement.XPathSelectElements("./Definition")
+        For Each xlDefinition As XElement In xlMainElement.XPathSelectElements("./Definition")
             hDgvrNewRow = dgviCalendars.Rows(dgviCalendars.Rows.Add())
             ' Reads back the ARGB integer written by SaveiCalDefinitions.
-            hDgvrNewRow.Cells(dgvcDateColor.Index).Style.BackColor = Color.FromArgb(CInt(tag.XPathSelectElement("./Color").Value))
-            hDgvrNewRow.Cells(dgvcDateURL.Index).Value = tag.XPathSelectElement("./URL").Value
-            hDgvrNewRow.Cells(dgvcDateTitle.Index).Value = tag.XPathSelectElement("./Title").Value
+            hDgvrNewRow.Cells(dgvcDateColor.Index).Style.BackColor = Color.FromArgb(CInt(xlDefinition.XPathSelectElement("./Color").Value))
+            hDgvrNewRow.Cells(dgvcDateURL.Index).Value = xlDefinition.XPathSelectElement("./URL").Value
+            hDgvrNewRow.Cells(dgvcDateTitle.Index).Value = xlDefinition.XPathSelectElement("./Title").Value
             hDgvrNewRow.Cells(dgvcDateipfad.Index).Value = GetFileNameOfiCal(hDgvrNewRow.Cells(dgvcDateURL.Index).Value)
 
             ' A dropped row is also missing from the next save, since FormClosing rewrites the

@@ -28,11 +28,11 @@ Public Module modMiniCals
         ' Indexed by position in month order, not by calendar number.
         Dim HTMLCode(2) As String
         Dim ll, i, k, CelPos, m As Integer
-        Dim CWP As String
-        Dim APPTR As String
+        Dim strHTML As String
+        Dim strMonthTitle As String
         Dim i1, j1 As Integer
         Dim tAppCol, tBackCol As Color
-        Dim c As String = GetApplicationName()
+        Dim strAppName As String = GetApplicationName()
         ' Application versions below 12 get Tahoma and a header size of 2, others Calibri and 3.
         fntName = IIf(GetApplicationVersion < 12, "Tahoma", "Calibri")
         Dim Ucal As ucCalender = Nothing
@@ -73,51 +73,51 @@ Public Module modMiniCals
                 i1 = 1
                 j1 = 1
                 HTMLCode(ll) = ""
-                CWP = "<table border=0 bgcolor=#FFFFFF>" & vbNewLine
+                strHTML = "<table border=0 bgcolor=#FFFFFF>" & vbNewLine
 
                 ' Monatsname und Jahr ohne trennende Leerzeichen eintragen
-                APPTR = Ucal.dbtnMonth.Text & " " & Ucal.dbtnYear.Text
-                If c = "Excel" Then
-                    APPTR = "&nbsp;" & Replace(APPTR, " ", "&nbsp;") & "&nbsp;"
+                strMonthTitle = Ucal.dbtnMonth.Text & " " & Ucal.dbtnYear.Text
+                If strAppName = "Excel" Then
+                    strMonthTitle = "&nbsp;" & Replace(strMonthTitle, " ", "&nbsp;") & "&nbsp;"
                 End If
-                CWP = CWP & "<tr valign='middle'><td height=24 bgcolor=#F2F2F2 colspan=8 align='center'>" &
-                            "<font face='" & fntName & "' size=" & IIf(GetApplicationVersion < 12, "2", "3") & "><b>" & APPTR & "</b></font></td></tr>" & vbNewLine
+                strHTML = strHTML & "<tr valign='middle'><td height=24 bgcolor=#F2F2F2 colspan=8 align='center'>" &
+                            "<font face='" & fntName & "' size=" & IIf(GetApplicationVersion < 12, "2", "3") & "><b>" & strMonthTitle & "</b></font></td></tr>" & vbNewLine
 
                 ' die WochenTage eintragen
-                CWP = CWP & "<tr valign='middle'>"
-                CWP = CWP & "<td valign='bottom'><font color=#000000 face='" & fntName & "' size=2>" & Ucal.lblKW.Text & "</font></td>"
+                strHTML = strHTML & "<tr valign='middle'>"
+                strHTML = strHTML & "<td valign='bottom'><font color=#000000 face='" & fntName & "' size=2>" & Ucal.lblKW.Text & "</font></td>"
                 For k = 0 To 6
                     ' Cells are found by control name: lblDay1 to lblDay7, lblKW1 to lblKW6 and
                     ' btn1 to btn42, that is six weeks of seven days read row by row; these names
                     ' must stay as they are.
-                    Lbl = CType(Ucal.Controls("lblDay" & CStr(k + 1)), Label)
+                    Lbl = Ucal.Controls("lblDay" & CStr(k + 1))
                     tAppCol = Lbl.ForeColor
-                    CWP = CWP & "<td><font color=" & RGB2HTMLColor(ColorTranslator.ToOle(tAppCol)) & " face='" & fntName & "' size=2>" & Lbl.Text & "</font></td>"
+                    strHTML = strHTML & "<td><font color=" & RGB2HTMLColor(ColorTranslator.ToOle(tAppCol)) & " face='" & fntName & "' size=2>" & Lbl.Text & "</font></td>"
                 Next k
-                CWP = CWP & "</tr>" & vbNewLine
+                strHTML = strHTML & "</tr>" & vbNewLine
 
                 ' die Tage eintragen
                 For i = 1 To 6
-                    Lbl = CType(Ucal.Controls("lblKW" & CStr(j1)), Label)
-                    CWP = CWP & "<tr valign='top'><td align='center'><font color=#81BEF7 face='" & fntName & "' size=2>" & CheckCell(Lbl.Text) & "</font></td>"
+                    Lbl = Ucal.Controls("lblKW" & CStr(j1))
+                    strHTML = strHTML & "<tr valign='top'><td align='center'><font color=#81BEF7 face='" & fntName & "' size=2>" & CheckCell(Lbl.Text) & "</font></td>"
                     j1 += 1
                     For m = 1 To 7
-                        Btn = CType(Ucal.pnlButtons.Controls("btn" & CStr(i1)), Button)
+                        Btn = Ucal.pnlButtons.Controls("btn" & CStr(i1))
                         tBackCol = Btn.BackColor
                         ' A back colour with ARGB value 0, such as Color.Empty, has the Name "0"
                         ' and is written as white.
-                        If tBackCol.Name.ToString = "0" Then
+                        If tBackCol.Name = "0" Then
                             tBackCol = Color.White
                         End If
                         tAppCol = Btn.ForeColor
-                        CWP = CWP & "<td align='center' bgcolor=" & RGB2HTMLColor(ColorTranslator.ToOle(tBackCol)) & "><font color=" & RGB2HTMLColor(ColorTranslator.ToOle(tAppCol)) & " face='" & fntName & "' size=2>" & CheckCell(Btn.Text) & "</font></td>" & vbNewLine
+                        strHTML = strHTML & "<td align='center' bgcolor=" & RGB2HTMLColor(ColorTranslator.ToOle(tBackCol)) & "><font color=" & RGB2HTMLColor(ColorTranslator.ToOle(tAppCol)) & " face='" & fntName & "' size=2>" & CheckCell(Btn.Text) & "</font></td>" & vbNewLine
                         i1 += 1
                     Next m
-                    CWP = CWP & "</tr>" & vbNewLine
+                    strHTML = strHTML & "</tr>" & vbNewLine
                 Next i
 
-                CWP = CWP & "</table>" & vbNewLine
-                HTMLCode(ll) = CWP
+                strHTML = strHTML & "</table>" & vbNewLine
+                HTMLCode(ll) = strHTML
             End If
             modOBVATOSubs.DoEvents()
         Next ll
@@ -126,75 +126,75 @@ Public Module modMiniCals
         CelPos = lNums.Count - 1
 
         ' die Tabellen der Kalender nebeneinander anordnen
-        CWP = ""
-        If c = "Outlook" Then
+        strHTML = ""
+        If strAppName = "Outlook" Then
             ' Header text is used for Outlook only; each line break starts a new paragraph.
             If strHeaderText <> "" Then
-                CWP = CWP & "<div>"
-                CWP = CWP + "<p>" + Replace(Replace(strHeaderText, "'", "&#39;"), vbNewLine, "<p>") + "<p><p>" & "</div>" & vbNewLine
+                strHTML = strHTML & "<div>"
+                strHTML = strHTML + "<p>" + Replace(Replace(strHeaderText, "'", "&#39;"), vbNewLine, "<p>") + "<p><p>" & "</div>" & vbNewLine
             End If
         End If
 
-        CWP = CWP & "<table border=0 cellpadding=5 cellspacing=5>"
-        CWP = CWP & "<tr valign=top>"
+        strHTML = strHTML & "<table border=0 cellpadding=5 cellspacing=5>"
+        strHTML = strHTML & "<tr valign=top>"
         For ll = 0 To CelPos
-            CWP = CWP & "<td>" & HTMLCode(ll) & "</td>" & vbNewLine
+            strHTML = strHTML & "<td>" & HTMLCode(ll) & "</td>" & vbNewLine
             ' Excel gets a spacer cell between tables, but not after the last one.
-            If c = "Excel" And ll < CelPos Then
-                CWP = CWP & "<td>&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;</td>" & vbNewLine
+            If strAppName = "Excel" And ll < CelPos Then
+                strHTML = strHTML & "<td>&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;</td>" & vbNewLine
             End If
         Next ll
-        CWP = CWP & "</tr></table>" & vbNewLine
+        strHTML = strHTML & "</tr></table>" & vbNewLine
 
-        CWP = CWP & "<div>" & IIf(c = "Excel", "<p>", "") & "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(GetMarkColor(3))) & ">g</font> = Feiertage | " &
+        strHTML = strHTML & "<div>" & IIf(strAppName = "Excel", "<p>", "") & "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(GetMarkColor(3))) & ">g</font> = Feiertage | " &
                 "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(GetMarkColor(1))) & ">g</font> = Ferien | " &
                 "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(GetMarkColor(2))) & ">g</font> = Termine vorhanden"
         ' iCalLegends holds only checked calendars with at least one marked day, as filled by
         ' RefreshSelectediCalDates.
         For Each lName As String In iCalLegends.Keys
-            CWP &= " | "
-            CWP &= "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(iCalLegends.Item(lName))) & ">g</font> = " & Replace(lName, "'", "&#39;")
+            strHTML &= " | "
+            strHTML &= "<font face=Webdings color=" & RGB2HTMLColor(ColorTranslator.ToOle(iCalLegends.Item(lName))) & ">g</font> = " & Replace(lName, "'", "&#39;")
         Next
-        CWP &= "</div>"
+        strHTML &= "</div>"
 
-        CWP = CWP & "<p><p><p>"
+        strHTML = strHTML & "<p><p><p>"
         If GratisVers Then
             Dim APPURL As String = "http://www.vendor.example/katalog/ol-monatskal"
-            CWP = CWP & "<br><br>" & "<div>" & IIf(c = "Excel", "<p>", "") & "...erstellt mit dem kostenlosen " & "<A href='" & APPURL & "' target='_top'>" &
+            strHTML = strHTML & "<br><br>" & "<div>" & IIf(strAppName = "Excel", "<p>", "") & "...erstellt mit dem kostenlosen " & "<A href='" & APPURL & "' target='_top'>" &
                           "<B>DranoNia Monatskalender für " & GetApplicationName() & "</b></A></div><br><br>"
         End If
 
         ' Apostrophe durch Anführungszeichen ersetzen; Kopftext und Legende tragen ihre als &#39;,
         ' die Unterschrift bleibt unverändert
-        CWP = Replace(CWP, "'", Chr(34))
+        strHTML = Replace(strHTML, "'", Chr(34))
 
         ' Unterschrift anhängen
-        If c = "Outlook" And (strSig <> "") Then
+        If strAppName = "Outlook" And (strSig <> "") Then
             If DoProto Then
                 SaveTextFile(strSig, AppDataPath() & "SigHTML.txt", System.Text.Encoding.Default)
             End If
 
-            CWP = CWP & "<br>" & strSig
+            strHTML = strHTML & "<br>" & strSig
         End If
 
         ' für Testzwecke ausgeben
         If DoProto Then
             ' This copy is taken after the apostrophes of the generated code became double quotes,
             ' but before the umlauts are replaced.
-            SaveTextFile(CWP, AppDataPath() & "tmp.htm", Nothing)
+            SaveTextFile(strHTML, AppDataPath() & "tmp.htm", Nothing)
         End If
 
         ' Umlaute ersetzen (für DataObT)
-        CWP = Replace(CWP, "ä", "&auml;")
+        strHTML = Replace(strHTML, "ä", "&auml;")
         ' Only ä, Ä, ö, Ö, ü and Ü become entities; other non-ASCII characters such as ß are
         ' passed on unchanged.
-        CWP = Replace(CWP, "Ä", "&Auml;")
-        CWP = Replace(CWP, "ö", "&ouml;")
-        CWP = Replace(CWP, "Ö", "&Ouml;")
-        CWP = Replace(CWP, "ü", "&uuml;")
-        CWP = Replace(CWP, "Ü", "&Uuml;")
+        strHTML = Replace(strHTML, "Ä", "&Auml;")
+        strHTML = Replace(strHTML, "ö", "&ouml;")
+        strHTML = Replace(strHTML, "Ö", "&Ouml;")
+        strHTML = Replace(strHTML, "ü", "&uuml;")
+        strHTML = Replace(strHTML, "Ü", "&Uuml;")
 
-        GetHTMLCode = CWP
+        GetHTMLCode = strHTML
 
     End Function
 

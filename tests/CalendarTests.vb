@@ -203,7 +203,7 @@ Public Class CalendarTests
         OnUI(Sub()
                  Dim objHost = StartHost()
                  Dim f = OpenMain(objHost.pnlRibbon, "Nachricht mit Monatskalendern")
-                 Dim fnLayout = Function() {f.txtHeader.Height, f.lblSigTXT.Top, f.clSig.Top, f.tlpMailConent.Height, f.Height}
+                 Dim fnLayout = Function() {f.txtHeader.Height, f.lblSigTXT.Top, f.clSig.Top, f.tlpMailContent.Height, f.Height}
                  Dim intBefore = fnLayout()
                  Raise(f.txtHeader, "OnDoubleClick", EventArgs.Empty)
                  Assert.Null(f.CancelButton)
