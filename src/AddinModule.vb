@@ -77,7 +77,7 @@ Public Class AddinModule
         Me.rbtnRunAddIn.Glyph = My.Resources.NewMailWithCals
         Me.rbtnRunAddIn.Id = "rbtnRunAddIn"
         Me.rbtnRunAddIn.ImageTransparentColor = System.Drawing.Color.Transparent
-        Me.rbtnRunAddIn.Ribbons = CType(16777216, AddinExpress.MSO.ADXRibbons)
+        Me.rbtnRunAddIn.Ribbons = AddinExpress.MSO.ADXRibbons.msrOutlookExplorer
         Me.rbtnRunAddIn.ScreenTip = "Neue Nachricht mit Monatskalendern anlegen"
         Me.rbtnRunAddIn.Size = AddinExpress.MSO.ADXRibbonXControlSize.xcsLarge
         Me.rbtnRunAddIn.SuperTip = "Neue Nachricht mit Monatskalendern anlegen"
@@ -94,7 +94,7 @@ Public Class AddinModule
         'rSep1
         '
         Me.rSep1.Id = "adxRibbonSeparator_75d6dc0cf5a146308e86e1b30e3f1ec1"
-        Me.rSep1.Ribbons = CType(16777216, AddinExpress.MSO.ADXRibbons)
+        Me.rSep1.Ribbons = AddinExpress.MSO.ADXRibbons.msrOutlookExplorer
         '
         'adxRibbonBox
         '
@@ -103,7 +103,7 @@ Public Class AddinModule
         Me.adxRibbonBox.Controls.Add(Me.rbtnHelp)
         Me.adxRibbonBox.Controls.Add(Me.rbtnOptions)
         Me.adxRibbonBox.Id = "adxRibbonBox_8432cdcd451067fc9809d8e0e38f5ed8"
-        Me.adxRibbonBox.Ribbons = CType(16777216, AddinExpress.MSO.ADXRibbons)
+        Me.adxRibbonBox.Ribbons = AddinExpress.MSO.ADXRibbons.msrOutlookExplorer
         '
         'rbtnInfo
         '
@@ -111,7 +111,7 @@ Public Class AddinModule
         Me.rbtnInfo.Glyph = My.Resources.Info
         Me.rbtnInfo.Id = "rbtnInfo"
         Me.rbtnInfo.ImageTransparentColor = System.Drawing.Color.Transparent
-        Me.rbtnInfo.Ribbons = CType(16777216, AddinExpress.MSO.ADXRibbons)
+        Me.rbtnInfo.Ribbons = AddinExpress.MSO.ADXRibbons.msrOutlookExplorer
         Me.rbtnInfo.ScreenTip = "Infos zum Add-In anzeigen"
         '
         'rbtnHelp
@@ -120,7 +120,7 @@ Public Class AddinModule
         Me.rbtnHelp.Glyph = My.Resources.Help
         Me.rbtnHelp.Id = "rbtnHelp"
         Me.rbtnHelp.ImageTransparentColor = System.Drawing.Color.Transparent
-        Me.rbtnHelp.Ribbons = CType(16777216, AddinExpress.MSO.ADXRibbons)
+        Me.rbtnHelp.Ribbons = AddinExpress.MSO.ADXRibbons.msrOutlookExplorer
         Me.rbtnHelp.ScreenTip = "Hilfe zum Add-In anzeigen"
         '
         'rbtnOptions
@@ -129,7 +129,7 @@ Public Class AddinModule
         Me.rbtnOptions.Glyph = My.Resources.Options
         Me.rbtnOptions.Id = "rbtnOptions"
         Me.rbtnOptions.ImageTransparentColor = System.Drawing.Color.Transparent
-        Me.rbtnOptions.Ribbons = CType(16777216, AddinExpress.MSO.ADXRibbons)
+        Me.rbtnOptions.Ribbons = AddinExpress.MSO.ADXRibbons.msrOutlookExplorer
         Me.rbtnOptions.ScreenTip = "Einstellungen des Add-Ins ändern"
         '
         'AddinModule
