@@ -3,12 +3,6 @@ Imports System.Xml.XPath
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Structure stDurations
-        Public dt As Date
-        Public dur As Integer
-        Public subj As String
-    End Structure
-
     ''' <summary>
     ''' Asks for a URL and then a title; either being empty ends without change. The first row
     ''' without URL is reused before a new row is appended.
